@@ -165,5 +165,221 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Icon)
             End Get
         End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Accumulated.
+        '''</summary>
+        Friend ReadOnly Property _Accumulated() As String
+            Get
+                Return ResourceManager.GetString("_Accumulated", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Byte.
+        '''</summary>
+        Friend ReadOnly Property _Byte() As String
+            Get
+                Return ResourceManager.GetString("_Byte", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Current.
+        '''</summary>
+        Friend ReadOnly Property _Current() As String
+            Get
+                Return ResourceManager.GetString("_Current", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Current bandwidth.
+        '''</summary>
+        Friend ReadOnly Property _CurrentBandWidth() As String
+            Get
+                Return ResourceManager.GetString("_CurrentBandWidth", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Interface.
+        '''</summary>
+        Friend ReadOnly Property _Interface() As String
+            Get
+                Return ResourceManager.GetString("_Interface", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Maximum.
+        '''</summary>
+        Friend ReadOnly Property _Maximum() As String
+            Get
+                Return ResourceManager.GetString("_Maximum", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Mean rate.
+        '''</summary>
+        Friend ReadOnly Property _MeanRate() As String
+            Get
+                Return ResourceManager.GetString("_MeanRate", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Received.
+        '''</summary>
+        Friend ReadOnly Property _Received() As String
+            Get
+                Return ResourceManager.GetString("_Received", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Sent.
+        '''</summary>
+        Friend ReadOnly Property _Sent() As String
+            Get
+                Return ResourceManager.GetString("_Sent", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Bandwidth.
+        '''</summary>
+        Friend ReadOnly Property BandWidth() As String
+            Get
+                Return ResourceManager.GetString("BandWidth", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Copy all.
+        '''</summary>
+        Friend ReadOnly Property DetailsCopyAllNodes() As String
+            Get
+                Return ResourceManager.GetString("DetailsCopyAllNodes", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Copy selected.
+        '''</summary>
+        Friend ReadOnly Property DetailsCopySelectNode() As String
+            Get
+                Return ResourceManager.GetString("DetailsCopySelectNode", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to DNS.
+        '''</summary>
+        Friend ReadOnly Property Dns() As String
+            Get
+                Return ResourceManager.GetString("Dns", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Gateway.
+        '''</summary>
+        Friend ReadOnly Property Gateway() As String
+            Get
+                Return ResourceManager.GetString("Gateway", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to IPv4.
+        '''</summary>
+        Friend ReadOnly Property IPv4() As String
+            Get
+                Return ResourceManager.GetString("IPv4", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Lease obtained.
+        '''</summary>
+        Friend ReadOnly Property LeaseObtained() As String
+            Get
+                Return ResourceManager.GetString("LeaseObtained", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to MAC.
+        '''</summary>
+        Friend ReadOnly Property Mac() As String
+            Get
+                Return ResourceManager.GetString("Mac", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Mask.
+        '''</summary>
+        Friend ReadOnly Property Mask() As String
+            Get
+                Return ResourceManager.GetString("Mask", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Network interface.
+        '''</summary>
+        Friend ReadOnly Property NetworkInterface() As String
+            Get
+                Return ResourceManager.GetString("NetworkInterface", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Network Interface Details.
+        '''</summary>
+        Friend ReadOnly Property NetworkInterfaceDetails() As String
+            Get
+                Return ResourceManager.GetString("NetworkInterfaceDetails", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Network type.
+        '''</summary>
+        Friend ReadOnly Property NetworkType() As String
+            Get
+                Return ResourceManager.GetString("NetworkType", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to No Internet connection.
+        '''</summary>
+        Friend ReadOnly Property No_Internet_connection() As String
+            Get
+                Return ResourceManager.GetString("No_Internet_connection", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to No network interface was found for the current profile..
+        '''</summary>
+        Friend ReadOnly Property NoNetworkInterfaceForCurrentProfileTip() As String
+            Get
+                Return ResourceManager.GetString("NoNetworkInterfaceForCurrentProfileTip", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to Status.
+        '''</summary>
+        Friend ReadOnly Property Status() As String
+            Get
+                Return ResourceManager.GetString("Status", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace
