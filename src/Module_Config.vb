@@ -54,7 +54,7 @@ Module Module_Config
     End Property
     Public Property YAxisUnit As FormatUnit.EnumSizeUnit
         Get
-            Return OperateRegistry.REG_DWORD_GetValue(Registry.CurrentUser, configKeyName, NameOf(YAxisUnit), FormatUnit.EnumSizeUnit.BinaryByte)
+            Return OperateRegistry.REG_DWORD_GetValue(Registry.CurrentUser, configKeyName, NameOf(YAxisUnit), FormatUnit.EnumSizeUnit.BYTE)
         End Get
         Set(value As FormatUnit.EnumSizeUnit)
             OperateRegistry.REG_DWORD_SetValue(Registry.CurrentUser, configKeyName, NameOf(YAxisUnit), value, -2)

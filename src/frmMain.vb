@@ -254,8 +254,8 @@ Public Class frmMain
             maxSentByteRate = 0
 
             ' These raw counters at the moment of selection are the baseline for the mean rate.
-            previousReceivedByte = currentNetworkInterface.GetIPStatistics.BytesReceived
-            previousSentByte = currentNetworkInterface.GetIPStatistics.BytesSent
+            previousReceivedByte = currentNetworkInterface.GetIPv4Statistics.BytesReceived
+            previousSentByte = currentNetworkInterface.GetIPv4Statistics.BytesSent
 
             startTime = Environment.TickCount
 
@@ -263,7 +263,7 @@ Public Class frmMain
             ' inside Invoke for this UI thread.
             If getDataThread IsNot Nothing Then
                 getDataThread.Abort()
-                While getDataThread.ThreadState <> System.Threading.ThreadState.Aborted
+                While getDataThread.IsAlive
                     Application.DoEvents()
                 End While
             End If
@@ -303,10 +303,11 @@ Public Class frmMain
             FormSetting.SetAdvTreeNodeHeight(myNode)
             atDetails.Nodes.Add(myNode)
             ' This is a late-bound WMI lookup. The configuration is matched to the adapter by
-            ' SettingID equal to its Id.
+            ' SettingID equal to its Id. When the lookup fails, moc stays Nothing and the loop
+            ' adds no row.
             Dim mc As Object = GetObject("win32_networkadapterconfiguration")
             Dim moc As Object = mc.GetInstances("settingid='" & Id & "'")
-            For Each mo As Object In moc
+            For Each mo As Object In If(moc, New Object() {})
                 myNode = New Node(str14)
                 myNode.Cells.Add(New DevComponents.AdvTree.Cell(CStr(mo.Caption)))
                 FormSetting.SetAdvTreeNodeHeight(myNode)
@@ -420,7 +421,7 @@ Public Class frmMain
         Next
 
         If strDns <> "" Then
-            myNode = New Node("DNS")
+            myNode = New Node(str23)
             myNode.Cells.Add(New DevComponents.AdvTree.Cell(strDns))
             FormSetting.SetAdvTreeNodeHeight(myNode)
             atDetails.Nodes.Add(myNode)
@@ -473,11 +474,11 @@ Public Class frmMain
         Chart1.Series(seriesReceived.Name).IsVisibleInLegend = False
         Chart1.Series(seriesSent.Name).IsVisibleInLegend = False
 
-        If Chart1.Titles Is Nothing Then
+        If Chart1.Titles.Count = 0 Then
             Chart1.Titles.Add(adapterName)
             Dim bandWidthTitle As Title = Chart1.Titles.Add(str3 & " : " & currentBandWidthDesc)
-
-        ElseIf Chart1.Titles.Count = 2 Then
+        End If
+        If Chart1.Titles.Count = 2 Then
             Chart1.Titles(0).Text = adapterName
             Chart1.Titles(1).Text = str3 & " : " & currentBandWidthDesc
 
@@ -639,8 +640,8 @@ Public Class frmMain
         End If
         Application.DoEvents()
 
-        Dim currentReceivedByte As Long = currentNetworkInterface.GetIPStatistics.BytesReceived
-        Dim currentSentByte As Long = currentNetworkInterface.GetIPStatistics.BytesSent
+        Dim currentReceivedByte As Long = currentNetworkInterface.GetIPv4Statistics.BytesReceived
+        Dim currentSentByte As Long = currentNetworkInterface.GetIPv4Statistics.BytesSent
         Dim currentTime As Long = Environment.TickCount
         'The lastTime from last seconds or less than a second
         Dim rateTime As Long = Convert.ToInt64((currentTime - lastTime) / 1000)
@@ -1022,7 +1023,11 @@ Public Class frmMain
             Else
                 NotifyIcon1.Icon = icoWireless0
             End If
-            getDataThread.Resume()
+            ' Mono raises this event on route changes too, with the network still available, and
+            ' Resume throws on a thread that is not paused.
+            If (getDataThread.ThreadState And (System.Threading.ThreadState.Suspended Or System.Threading.ThreadState.SuspendRequested)) <> 0 Then
+                getDataThread.Resume()
+            End If
         End If
     End Sub
 
