@@ -1,0 +1,75 @@
+Imports System.Globalization
+Imports System.IO
+
+Public Class StartTests
+    Inherits ProgramTest
+
+    <Test>
+    Public Sub StartShowsInitializingThenTitledWindowListingAdapters()
+        form = StartProgram()
+        Assert.That(InitializingSeen, [Is].True)
+        Assert.That(OpenForms().OfType(Of W10MPCL.frmInitializing)(), [Is].Empty)
+        Assert.That(OnUi(form, Function() form.Text), [Is].EqualTo("Network Monitor 1.0"))
+        Assert.That(OnUi(form, Function() form.Visible AndAlso form.WindowState = FormWindowState.Normal), [Is].True)
+        Dim names As String() = OnUi(form, Function() form.cbNetworkAdapters.Items.Cast(Of Object)().Select(Function(i) form.cbNetworkAdapters.GetItemText(i)).ToArray())
+        Assert.That(names, Does.Contain("nm0").And.Contain("nm1"))
+    End Sub
+
+    <TestCase(False), TestCase(True)>
+    Public Sub LogonStartIsMinimizedWithoutInitializingAndToTrayWithMinToTray(minToTray As Boolean)
+        Module_Config.MinToTray = minToTray
+        form = StartProgram("SilentStart")
+        Assert.That(Module_Main.blnStartByTask, [Is].True)
+        Assert.That(InitializingSeen, [Is].False)
+        Assert.That(OnUi(form, Function() form.WindowState), [Is].EqualTo(FormWindowState.Minimized))
+        Assert.That(OnUi(form, Function() form.ShowInTaskbar), [Is].False)
+        Assert.That(OnUi(form, Function() form.Visible), [Is].EqualTo(Not minToTray))
+        Assert.That(OnUi(form, Function() form.NotifyIcon1.Visible), [Is].EqualTo(minToTray))
+    End Sub
+
+    <Test>
+    Public Sub MinimizingHidesToTrayAndShowBringsWindowBack()
+        Module_Config.MinToTray = True
+        form = StartProgram()
+        OnUi(form, Sub() form.WindowState = FormWindowState.Minimized)
+        WaitFor(Function() Not OnUi(form, Function() form.Visible), 5)
+        Assert.That(OnUi(form, Function() form.NotifyIcon1.Visible), [Is].True)
+
+        OnUi(form, Sub() form.tsmiShow.PerformClick())
+        Assert.That(OnUi(form, Function() form.Visible AndAlso form.ShowInTaskbar), [Is].True)
+        Assert.That(OnUi(form, Function() form.WindowState), [Is].EqualTo(FormWindowState.Normal))
+        Assert.That(OnUi(form, Function() form.NotifyIcon1.Visible), [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub MovedWindowIsPutBackOnNextStart()
+        form = StartProgram()
+        OnUi(form, Sub() form.Location = New Point(140, 90))
+        StopProgram(form)
+        form = StartProgram()
+        Assert.That(OnUi(form, Function() form.Location), [Is].EqualTo(New Point(140, 90)))
+    End Sub
+
+    <Test>
+    Public Sub OtherLanguageTakesItsNumberedTexts()
+        Dim folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Languages")
+        Directory.CreateDirectory(folder)
+        File.WriteAllLines(Path.Combine(folder, "German.txt"), {"2772=Netzwerkmonitor", "136=Optionen", "1613=Anzeigen", "1243=Bandbreite", "2773=Empfangen", "216=Schnittstelle", "331=Wert"})
+        UICulture = New CultureInfo("de-DE")
+        Try
+            form = StartProgram()
+        Finally
+            UICulture = Nothing
+            Directory.Delete(folder, True)
+        End Try
+        Assert.That(OnUi(form, Function() form.Text), [Is].EqualTo("Netzwerkmonitor 1.0"))
+        Assert.That(OnUi(form, Function() form.btnXOptions.Text), [Is].EqualTo("Optionen"))
+        Assert.That(OnUi(form, Function() form.tsmiShow.Text), [Is].EqualTo("Anzeigen"))
+        Assert.That(OnUi(form, Function() form.chValue.Text), [Is].EqualTo("Wert"))
+        Assert.That(LegendCell(form, 0, 0), [Is].EqualTo("Bandbreite"))
+        Assert.That(LegendCell(form, 1, 1), [Is].EqualTo("Empfangen"))
+        Assert.That(OnUi(form, Function() form.atDetails.Nodes(0).Text), [Is].EqualTo("Schnittstelle"))
+        ' Texts that the file lacks stay English.
+        Assert.That(OnUi(form, Function() form.btnXClose.Text), [Is].EqualTo("&Close"))
+    End Sub
+End Class
