@@ -1,4 +1,5 @@
 Imports System.Windows.Forms.DataVisualization.Charting
+Imports System.Net.NetworkInformation
 Imports W10MPCL
 
 Public Class ChartTests
@@ -87,9 +88,17 @@ Public Class ChartTests
     <Test>
     Public Sub NetworkLossPausesSamplingAndItsReturnResumes()
         StartOnNm0()
-        ' A route change with the network still there leaves sampling running.
-        Net.Run("ip", "route add 10.9.8.0/24 dev nm0")
-        Threading.Thread.Sleep(1000)
+        ' Mono reports a route change with the network still there. Handlers run in order and
+        ' an exception stops the rest, so this later one counts only when frmMain's ran through.
+        Dim answered As Integer = 0
+        Dim counter As NetworkAvailabilityChangedEventHandler = Sub(sender, e) answered += 1
+        AddHandler NetworkChange.NetworkAvailabilityChanged, counter
+        Try
+            Net.Run("ip", "route add 10.9.8.0/24 dev nm0")
+            WaitFor(Function() answered > 0, 5)
+        Finally
+            RemoveHandler NetworkChange.NetworkAvailabilityChanged, counter
+        End Try
         NextTick(form)
 
         Net.Run("ip", "link set nm1 down")

@@ -33,7 +33,7 @@ Module Harness
     End Function
 
     Sub StopProgram(form As frmMain)
-        form.Invoke(Sub()
+        OnUi(form, Sub()
                         DirectCast(Field(form, "getDataThread"), Thread).Abort()
                         RemoveHandler NetworkChange.NetworkAvailabilityChanged, DirectCast([Delegate].CreateDelegate(GetType(NetworkAvailabilityChangedEventHandler), form, "NetworkChange_NetworkAvailabilityChanged"), NetworkAvailabilityChangedEventHandler)
                         Application.ExitThread()
@@ -49,13 +49,19 @@ Module Harness
         End Try
     End Function
 
+    ''' <summary>Runs f on the UI thread; a UI thread that stops answering fails the test.</summary>
     Function OnUi(Of T)(control As Control, f As Func(Of T)) As T
-        Return DirectCast(control.Invoke(f), T)
+        Return DirectCast(Answer(control, control.BeginInvoke(f)), T)
     End Function
 
     Sub OnUi(control As Control, action As Action)
-        control.Invoke(action)
+        Answer(control, control.BeginInvoke(action))
     End Sub
+
+    Private Function Answer(control As Control, pending As IAsyncResult) As Object
+        If Not pending.AsyncWaitHandle.WaitOne(20000) Then Assert.Fail("the window does not answer")
+        Return control.EndInvoke(pending)
+    End Function
 
     Function Field(target As Object, name As String) As Object
         Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)

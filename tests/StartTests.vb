@@ -54,7 +54,7 @@ Public Class StartTests
     Public Sub OtherLanguageTakesItsNumberedTexts()
         Dim folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Languages")
         Directory.CreateDirectory(folder)
-        File.WriteAllLines(Path.Combine(folder, "German.txt"), {"2772=Netzwerkmonitor", "136=Optionen", "1613=Anzeigen", "1243=Bandbreite", "2773=Empfangen", "216=Schnittstelle", "331=Wert"})
+        File.WriteAllLines(Path.Combine(folder, "German.txt"), {"2772=Netzwerkmonitor", "136=Optionen", "1613=Anzeigen", "1243=Bandbreite", "2773=Empfangen", "216=Schnittstelle", "331=Wert", "818=Namensserver"})
         UICulture = New CultureInfo("de-DE")
         Try
             form = StartProgram()
@@ -69,6 +69,7 @@ Public Class StartTests
         Assert.That(LegendCell(form, 0, 0), [Is].EqualTo("Bandbreite"))
         Assert.That(LegendCell(form, 1, 1), [Is].EqualTo("Empfangen"))
         Assert.That(OnUi(form, Function() form.atDetails.Nodes(0).Text), [Is].EqualTo("Schnittstelle"))
+        Assert.That(OnUi(form, Function() form.atDetails.Nodes.Cast(Of DevComponents.AdvTree.Node)().Select(Function(n) n.Text)), Has.No.Member("DNS"))
         ' Texts that the file lacks stay English.
         Assert.That(OnUi(form, Function() form.btnXClose.Text), [Is].EqualTo("&Close"))
     End Sub
