@@ -26,7 +26,7 @@ Module Harness
         WaitFor(Function()
                     InitializingSeen = InitializingSeen OrElse OpenForms().OfType(Of W10MPCL.frmInitializing)().Any()
                     Return frmOptions.o_frmMain IsNot Nothing AndAlso Field(frmOptions.o_frmMain, "getDataThread") IsNot Nothing
-                End Function)
+                End Function, pollMilliseconds:=1)
         Dim form As frmMain = frmOptions.o_frmMain
         Thread.Sleep(1500)
         Return form
@@ -38,7 +38,10 @@ Module Harness
                         RemoveHandler NetworkChange.NetworkAvailabilityChanged, DirectCast([Delegate].CreateDelegate(GetType(NetworkAvailabilityChangedEventHandler), form, "NetworkChange_NetworkAvailabilityChanged"), NetworkAvailabilityChangedEventHandler)
                         Application.ExitThread()
                     End Sub)
-        uiThread.Join(10000)
+        ' A logon start leaves Mono waiting inside Load for the minimized window to be mapped,
+        ' which no window manager does; ExitThread cannot end that wait.
+        If Not uiThread.Join(5000) Then uiThread.Abort()
+        Assert.That(uiThread.Join(5000), [Is].True, "the UI thread ends")
     End Sub
 
     Function OpenForms() As Form()
@@ -51,14 +54,24 @@ Module Harness
 
     ''' <summary>Runs f on the UI thread; a UI thread that stops answering fails the test.</summary>
     Function OnUi(Of T)(control As Control, f As Func(Of T)) As T
-        Return DirectCast(Answer(control, control.BeginInvoke(f)), T)
+        Return DirectCast(Answer(control, f), T)
     End Function
 
     Sub OnUi(control As Control, action As Action)
-        Answer(control, control.BeginInvoke(action))
+        Answer(control, action)
     End Sub
 
-    Private Function Answer(control As Control, pending As IAsyncResult) As Object
+    Private Function Answer(control As Control, method As [Delegate]) As Object
+        Dim pending As IAsyncResult = Nothing
+        ' Under Mono, hiding to the tray makes the window's handle anew: wait for the new one.
+        WaitFor(Function()
+                    Try
+                        pending = control.BeginInvoke(method)
+                        Return True
+                    Catch ex As InvalidOperationException
+                        Return False
+                    End Try
+                End Function, 5)
         If Not pending.AsyncWaitHandle.WaitOne(20000) Then Assert.Fail("the window does not answer")
         Return control.EndInvoke(pending)
     End Function
@@ -67,11 +80,11 @@ Module Harness
         Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
     End Function
 
-    Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 20)
+    Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 20, Optional pollMilliseconds As Integer = 20)
         Dim deadline As Date = Date.Now.AddSeconds(seconds)
         While Not condition()
             If Date.Now > deadline Then Assert.Fail("timed out")
-            Thread.Sleep(20)
+            Thread.Sleep(pollMilliseconds)
         End While
     End Sub
 

@@ -32,6 +32,7 @@ Public Class StartTests
         Module_Config.MinToTray = True
         form = StartProgram()
         OnUi(form, Sub() form.WindowState = FormWindowState.Minimized)
+        Threading.Thread.Sleep(1000)
         WaitFor(Function() Not OnUi(form, Function() form.Visible), 5)
         Assert.That(OnUi(form, Function() form.NotifyIcon1.Visible), [Is].True)
 
