@@ -16,12 +16,11 @@ Public Class ChartTests
         NextTick(form)
     End Sub
 
-    Private Function StartOnNm0() As frmMain
+    Private Sub StartOnNm0()
         form = StartProgram()
         SelectAdapter(form, "nm0")
         NextTick(form)
-        Return form
-    End Function
+    End Sub
 
     <Test>
     Public Sub ChartPlotsRatesTitlesAndLegendOfChosenAdapter()
