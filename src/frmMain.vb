@@ -94,6 +94,9 @@ Public Class frmMain
     Private CMDFilePath As String = Environment.SystemDirectory & "\cmd.exe"
 
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Mono raises Load again for each new handle (ShowInTaskbar makes one); the window is
+        ' set up once.
+        If initFinished Then Exit Sub
 
         frmOptions.o_frmMain = Me
         ' This runs before the title is built because it may replace Module_Config.appTitle. It
@@ -267,21 +270,27 @@ Public Class frmMain
                     Application.DoEvents()
                 End While
             End If
-            ' The new thread starts only after all counters and the baseline are reset, so its
-            ' first tick sees the fresh state.
-            myDelegate = AddressOf ImportDataMethod
-            getDataThread = New Thread(AddressOf GetData)
-            getDataThread.IsBackground = True
-            getDataThread.Start()
-
             ' A start by task stays minimized, and Resize may then move the window to the tray.
+            ' This waits for the message loop: under Mono, Load runs inside the making of the
+            ' first window, which ShowInTaskbar cannot make anew there, and the loop's start
+            ' activates the window again.
             If blnStartByTask Then
-                WindowState = FormWindowState.Minimized
-                ShowInTaskbar = False
+                BeginInvoke(New MethodInvoker(Sub()
+                                                  WindowState = FormWindowState.Minimized
+                                                  ShowInTaskbar = False
+                                              End Sub))
             Else
                 ' doneWithInit exists only when the program was not started by a task.
                 doneWithInit.Close()
             End If
+            ' The new thread starts only after all counters and the baseline are reset, so its
+            ' first tick sees the fresh state. It starts from the message loop, after the block
+            ' above: under Mono, Load runs before the window knows its thread, an Invoke made then
+            ' runs on the calling thread, and one made while the window is made anew fails.
+            myDelegate = AddressOf ImportDataMethod
+            getDataThread = New Thread(AddressOf GetData)
+            getDataThread.IsBackground = True
+            BeginInvoke(New MethodInvoker(AddressOf getDataThread.Start))
             Opacity = 100
         End If
     End Sub
