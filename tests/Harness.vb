@@ -32,16 +32,24 @@ Module Harness
         Return form
     End Function
 
+    ''' <summary>Fails when a thread of the program has died, or when the UI thread hangs.</summary>
     Sub StopProgram(form As frmMain)
+        Dim sampling As Thread = Field(form, "getDataThread")
+        Assert.That(uiThread.IsAlive AndAlso sampling.IsAlive, [Is].True, "the program's threads run")
         OnUi(form, Sub()
-                        DirectCast(Field(form, "getDataThread"), Thread).Abort()
+                        sampling.Abort()
                         RemoveHandler NetworkChange.NetworkAvailabilityChanged, DirectCast([Delegate].CreateDelegate(GetType(NetworkAvailabilityChangedEventHandler), form, "NetworkChange_NetworkAvailabilityChanged"), NetworkAvailabilityChangedEventHandler)
-                        Application.ExitThread()
                     End Sub)
-        ' A logon start leaves Mono waiting inside Load for the minimized window to be mapped,
-        ' which no window manager does; ExitThread cannot end that wait.
-        If Not uiThread.Join(5000) Then uiThread.Abort()
-        Assert.That(uiThread.Join(5000), [Is].True, "the UI thread ends")
+        ' The DoEvents of a tick, or a closing dialog's loop, would take the quit message: the
+        ' loop is ended once sampling has, and again until the UI thread ends.
+        Assert.That(sampling.Join(10000), [Is].True, "sampling ends")
+        WaitFor(Function()
+                    Try
+                        form.BeginInvoke(New MethodInvoker(AddressOf Application.ExitThread))
+                    Catch ex As InvalidOperationException
+                    End Try
+                    Return uiThread.Join(1000)
+                End Function, 10)
     End Sub
 
     Function OpenForms() As Form()
@@ -106,6 +114,16 @@ Module Harness
     Function TrayIcon(form As frmMain) As String
         Dim icon As Object = OnUi(form, Function() form.NotifyIcon1.Icon)
         Return GetType(frmMain).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(f) f.FieldType Is GetType(Icon) AndAlso f.GetValue(form) Is icon).Name
+    End Function
+
+    ''' <summary>Whether the X server shows the form's window: xdotool finds only mapped windows.</summary>
+    Function Mapped(form As Form) As Boolean
+        Dim title As String = OnUi(form, Function() form.Text)
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", $"search --onlyvisible --name ""^{title}$"" ") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return p.ExitCode = 0
+        End Using
     End Function
 
     ''' <summary>A real click of the X server at a point of control.</summary>

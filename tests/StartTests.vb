@@ -21,16 +21,28 @@ Public Class StartTests
         form = StartProgram("SilentStart")
         Assert.That(Module_Main.blnStartByTask, [Is].True)
         Assert.That(InitializingSeen, [Is].False)
-        Assert.That(OnUi(form, Function() form.WindowState), [Is].EqualTo(FormWindowState.Minimized))
         Assert.That(OnUi(form, Function() form.ShowInTaskbar), [Is].False)
         Assert.That(OnUi(form, Function() form.Visible), [Is].EqualTo(Not minToTray))
         Assert.That(OnUi(form, Function() form.NotifyIcon1.Visible), [Is].EqualTo(minToTray))
+        ' Minimized or hidden: Mono reads a window made minimized as Normal.
+        Assert.That(Mapped(form), [Is].False, "the X server shows no window")
+        NextTick(form)
+        If minToTray Then
+            OnUi(form, Sub() form.tsmiShow.PerformClick())
+            WaitFor(Function() Mapped(form), 5)
+            NextTick(form)
+        End If
     End Sub
 
     <Test>
     Public Sub MinimizingHidesToTrayAndShowBringsWindowBack()
         Module_Config.MinToTray = True
         form = StartProgram()
+        Dim second As String = OnUi(form, Function() form.cbNetworkAdapters.GetItemText(form.cbNetworkAdapters.Items(1)))
+        SelectAdapter(form, second)
+        NextTick(form)
+        Net.Send("nm0", 3000, 3000)
+        NextTick(form)
         OnUi(form, Sub() form.WindowState = FormWindowState.Minimized)
         Threading.Thread.Sleep(1000)
         WaitFor(Function() Not OnUi(form, Function() form.Visible), 5)
@@ -40,6 +52,10 @@ Public Class StartTests
         Assert.That(OnUi(form, Function() form.Visible AndAlso form.ShowInTaskbar), [Is].True)
         Assert.That(OnUi(form, Function() form.WindowState), [Is].EqualTo(FormWindowState.Normal))
         Assert.That(OnUi(form, Function() form.NotifyIcon1.Visible), [Is].False)
+        Assert.That(OnUi(form, Function() form.cbNetworkAdapters.Text), [Is].EqualTo(second))
+        Assert.That(LegendCell(form, 1, 3), [Is].Not.EqualTo("0 B/s"))
+        Assert.That(OnUi(form, Function() DirectCast(Field(form, "objCMButtonItem"), DevComponents.DotNetBar.ButtonItem).SubItems.Count), [Is].EqualTo(2))
+        Assert.That(OnUi(form, Function() form.atDetails.Nodes.Count), [Is].GreaterThan(0))
     End Sub
 
     <Test>
