@@ -142,7 +142,8 @@ Public Class frmMain
         Dim arr As New ArrayList
         arrNetworkInterface = NetworkInterface.GetAllNetworkInterfaces()
         ' Only Ethernet and Wi-Fi adapters are listed, whatever their status. Only those that are
-        ' Up go into lstIndex as candidates for the first selection.
+        ' Up go into lstIndex as candidates for the first selection; with none Up, the first
+        ' listed adapter is chosen.
         For i As Integer = 0 To arrNetworkInterface.Length - 1
             'get all physical network interface (Ethernet and Wifi)
             If arrNetworkInterface(i).NetworkInterfaceType = Net.NetworkInformation.NetworkInterfaceType.Ethernet OrElse arrNetworkInterface(i).NetworkInterfaceType = Net.NetworkInformation.NetworkInterfaceType.Wireless80211 Then
@@ -162,7 +163,7 @@ Public Class frmMain
 
 
         If cbNetworkAdapters.Items.Count > 0 Then
-            cbNetworkAdapters.SelectedValue = lstIndex.Item(0)
+            If lstIndex.Count > 0 Then cbNetworkAdapters.SelectedValue = lstIndex.Item(0) Else cbNetworkAdapters.SelectedIndex = 0
             ' Called directly so the first adapter is set up even when setting SelectedValue
             ' raises no change event.
             cbNetworkAdapters_SelectedIndexChanged(Nothing, Nothing)

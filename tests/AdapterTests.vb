@@ -30,6 +30,21 @@ Public Class AdapterTests
         Assert.That(LegendCell(form, 2, 3), [Is].EqualTo("0 B/s"))
     End Sub
 
+    <Test>
+    Public Sub WithNoAdapterUpTheFirstListedIsChosen()
+        Net.Run("ip", "link set nm0 down")
+        Net.Run("ip", "link set nm1 down")
+        Try
+            form = StartProgram()
+            Assert.That(OnUi(form, Function() form.cbNetworkAdapters.SelectedIndex), [Is].EqualTo(0))
+            Assert.That(OnUi(form, Function() form.Chart1.Titles(0).Text), [Is].EqualTo(OnUi(form, Function() form.cbNetworkAdapters.Text)))
+            NextTick(form)
+        Finally
+            Net.DeletePair(0)
+            Net.CreatePair(0)
+        End Try
+    End Sub
+
     Private Function Rows() As String()
         Return OnUi(form, Function() form.atDetails.Nodes.Cast(Of Node)().Select(Function(n) String.Join(" | ", n.Cells.Select(Function(c) c.Text))).ToArray())
     End Function
