@@ -1015,6 +1015,11 @@ Public Class frmMain
     End Sub
 
     Private Sub NetworkChange_NetworkAvailabilityChanged(ByVal sender As Object, ByVal e As NetworkAvailabilityEventArgs)
+        ' The event comes on a thread of its own; the controls change on the UI thread.
+        If InvokeRequired Then
+            BeginInvoke(New NetworkAvailabilityChangedEventHandler(AddressOf NetworkChange_NetworkAvailabilityChanged), sender, e)
+            Exit Sub
+        End If
         lblNetworkStatus.Visible = Not e.IsAvailable
         Chart1.Visible = e.IsAvailable
 

@@ -100,10 +100,12 @@ Public Class ChartTests
         End Try
         NextTick(form)
 
+        Dim changedOn As Threading.Thread = Nothing
+        AddHandler form.lblNetworkStatus.VisibleChanged, Sub() changedOn = Threading.Thread.CurrentThread
         Net.Run("ip", "link set nm1 down")
         Net.Run("ip", "addr flush dev nm0")
-        ' The handler runs on the network event's thread: the label and the chart change in turn.
         WaitFor(Function() OnUi(form, Function() form.lblNetworkStatus.Visible AndAlso Not form.Chart1.Visible) AndAlso TrayIcon(form) = "icoInvalidNetwork", 10)
+        Assert.That(changedOn, [Is].SameAs(OnUi(form, Function() Threading.Thread.CurrentThread)))
         Assert.That(OnUi(form, Function() form.lblNetworkStatus.Text), [Is].EqualTo("No Internet connection"))
         Dim paused As Object = OnUi(form, Function() form.Chart1.Series(0).Points.Last())
         Threading.Thread.Sleep(2500)
