@@ -266,6 +266,10 @@ Public Class frmMain
             ' The wait pumps messages rather than blocking, since the old thread may be waiting
             ' inside Invoke for this UI thread.
             If getDataThread IsNot Nothing Then
+                ' A thread paused by a network loss must run again before it can be aborted.
+                If (getDataThread.ThreadState And (System.Threading.ThreadState.Suspended Or System.Threading.ThreadState.SuspendRequested)) <> 0 Then
+                    getDataThread.Resume()
+                End If
                 getDataThread.Abort()
                 While getDataThread.IsAlive
                     Application.DoEvents()
