@@ -330,9 +330,10 @@ Public Class frmMain
                 myNode = New Node(str15)
                 Dim networkType As String = CStr(mo.Description)
                 myNode.Cells.Add(New DevComponents.AdvTree.Cell(networkType))
-                ' Only an exact "Wireless" counts. isWireless is set only inside this loop, so
-                ' when no row matches it keeps the value from the previous adapter.
-                If networkType = "Wireless" Then
+                ' The description is the adapter's full name, so the adapter's type tells a wireless
+                ' one. isWireless is set only inside this loop, so when no row matches it keeps the
+                ' value from the previous adapter.
+                If currentNetworkInterface.NetworkInterfaceType = Net.NetworkInformation.NetworkInterfaceType.Wireless80211 Then
                     isWireless = True
                 Else
                     isWireless = False
