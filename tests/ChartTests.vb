@@ -104,16 +104,19 @@ Public Class ChartTests
         AddHandler form.lblNetworkStatus.VisibleChanged, Sub() changedOn = Threading.Thread.CurrentThread
         Net.Run("ip", "link set nm1 down")
         Net.Run("ip", "addr flush dev nm0")
-        WaitFor(Function() OnUi(form, Function() form.lblNetworkStatus.Visible AndAlso Not form.Chart1.Visible) AndAlso TrayIcon(form) = "icoInvalidNetwork", 10)
+        WaitFor(Function() OnUi(form, Function() form.lblNetworkStatus.Visible), 10)
         Assert.That(changedOn, [Is].SameAs(OnUi(form, Function() Threading.Thread.CurrentThread)))
         Assert.That(OnUi(form, Function() form.lblNetworkStatus.Text), [Is].EqualTo("No Internet connection"))
+        Assert.That(OnUi(form, Function() form.Chart1.Visible), [Is].False)
+        Assert.That(TrayIcon(form), [Is].EqualTo("icoInvalidNetwork"))
         Dim paused As Object = OnUi(form, Function() form.Chart1.Series(0).Points.Last())
         Threading.Thread.Sleep(2500)
         Assert.That(OnUi(form, Function() form.Chart1.Series(0).Points.Last()), [Is].SameAs(paused))
 
         Net.DeletePair(0)
         Net.CreatePair(0)
-        WaitFor(Function() OnUi(form, Function() Not form.lblNetworkStatus.Visible AndAlso form.Chart1.Visible), 10)
+        WaitFor(Function() Not OnUi(form, Function() form.lblNetworkStatus.Visible), 10)
+        Assert.That(OnUi(form, Function() form.Chart1.Visible), [Is].True)
         NextTick(form)
     End Sub
 End Class
