@@ -310,7 +310,7 @@ Public Class frmMain
         FormSetting.SetAdvTreeNodeHeight(myNode)
         atDetails.Nodes.Add(myNode)
 
-        Dim Id As String = System.Convert.ToString(currentNetworkInterface.Id)
+        Dim Id As String = currentNetworkInterface.Id
         If Id <> "" Then
             myNode = New Node("Id")
             myNode.Cells.Add(New DevComponents.AdvTree.Cell(Id))
@@ -491,7 +491,7 @@ Public Class frmMain
 
         If Chart1.Titles.Count = 0 Then
             Chart1.Titles.Add(adapterName)
-            Dim bandWidthTitle As Title = Chart1.Titles.Add(str3 & " : " & currentBandWidthDesc)
+            Chart1.Titles.Add(str3 & " : " & currentBandWidthDesc)
         End If
         If Chart1.Titles.Count = 2 Then
             Chart1.Titles(0).Text = adapterName
@@ -614,7 +614,7 @@ Public Class frmMain
     Sub SetChartTypeColor()
         Dim selectedValue As String = Module_Config.RegSeriesChartType
         ' RegSeriesChartType must hold a SeriesChartType member name, or Enum.Parse throws.
-        Dim selectedType As System.Windows.Forms.DataVisualization.Charting.SeriesChartType = [Enum].Parse(GetType(SeriesChartType), selectedValue)
+        Dim selectedType As SeriesChartType = [Enum].Parse(GetType(SeriesChartType), selectedValue)
         seriesReceived.ChartType = selectedType
         seriesSent.ChartType = selectedType
         seriesReceived.Color = Module_Config.ReceivedColor
@@ -639,7 +639,7 @@ Public Class frmMain
         While True
             ' Invoke runs ImportDataMethod on the UI thread and blocks until it returns, so ticks
             ' never overlap. The period is one second plus the time that call takes.
-            Dim u As Object = Invoke(myDelegate)
+            Invoke(myDelegate)
             Thread.Sleep(1000)
         End While
     End Sub
@@ -867,7 +867,7 @@ Public Class frmMain
 
     Private Sub btnXOptions_Click(sender As Object, e As EventArgs) Handles btnXOptions.Click
         Dim fOptions As New frmOptions
-        Dim u As DialogResult = fOptions.ShowDialog()
+        fOptions.ShowDialog()
     End Sub
 
     Private Sub frmMain_Click(sender As Object, e As EventArgs) Handles Me.Click
@@ -919,17 +919,17 @@ Public Class frmMain
 
     Private Sub tsmiNetworkStatus_Click(sender As Object, e As EventArgs) Handles tsmiNetworkStatus.Click
         Try
-            Dim p As Process = System.Diagnostics.Process.Start("ms-settings:network-status")
+            Process.Start("ms-settings:network-status")
         Catch ex As Exception
-            Dim result As DialogResult = MessageBox.Show(ex.Message)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
     Private Sub tsmiDataUsage_Click(sender As Object, e As EventArgs) Handles tsmiDataUsage.Click
         Try
-            Dim p As Process = System.Diagnostics.Process.Start("ms-settings:datausage")
+            Process.Start("ms-settings:datausage")
         Catch ex As Exception
-            Dim result As DialogResult = MessageBox.Show(ex.Message)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
