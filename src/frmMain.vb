@@ -11,34 +11,34 @@ Imports W10MPCL
 Public Class frmMain
     Private initFinished As Boolean
     '//Chart names
-    Dim str1 As String = My.Resources._Received
-    Dim str2 As String = My.Resources._Sent
-    Dim str3 As String = My.Resources._Interface
-    Dim str4 As String = My.Resources._CurrentBandWidth
-    Dim str5 As String = My.Resources._Current
-    Dim str6 As String = My.Resources._Maximum
-    Dim str7 As String = My.Resources._Accumulated
-    Dim str8 As String = My.Resources._MeanRate
-    Dim str9 As String = My.Resources._Byte
+    Dim strReceived As String = My.Resources._Received
+    Dim strSent As String = My.Resources._Sent
+    Dim strInterface As String = My.Resources._Interface
+    Dim strCurrentBandWidth As String = My.Resources._CurrentBandWidth
+    Dim strCurrent As String = My.Resources._Current
+    Dim strMaximum As String = My.Resources._Maximum
+    Dim strAccumulated As String = My.Resources._Accumulated
+    Dim strMeanRate As String = My.Resources._MeanRate
+    Dim strByte As String = My.Resources._Byte
     'epDetails
-    Dim str10 As String = My.Resources.DetailsCopySelectNode
-    Dim str11 As String = My.Resources.DetailsCopyAllNodes
-    Dim str12 As String = My.Resources.NetworkInterfaceDetails
+    Dim strDetailsCopySelectNode As String = My.Resources.DetailsCopySelectNode
+    Dim strDetailsCopyAllNodes As String = My.Resources.DetailsCopyAllNodes
+    Dim strNetworkInterfaceDetails As String = My.Resources.NetworkInterfaceDetails
     '//atDetails nodes
-    Dim str13 As String = My.Resources.NetworkInterface
-    Dim str14 As String = My.Resources.IPv4
-    Dim str15 As String = My.Resources.NetworkType
-    Dim str16 As String = My.Resources.Status
-    Dim str17 As String = My.Resources.LeaseObtained
-    Dim str18 As String = My.Resources.BandWidth
-    Dim str19 As String = My.Resources.Mac
-    Dim str20 As String = "IP"
-    Dim str21 As String = My.Resources.Mask
-    Dim str22 As String = My.Resources.Gateway
-    Dim str23 As String = My.Resources.Dns
-    Dim str24 As String = My.Resources.NoNetworkInterfaceForCurrentProfileTip
+    Dim strNetworkInterface As String = My.Resources.NetworkInterface
+    Dim strIPv4 As String = My.Resources.IPv4
+    Dim strNetworkType As String = My.Resources.NetworkType
+    Dim strStatus As String = My.Resources.Status
+    Dim strLeaseObtained As String = My.Resources.LeaseObtained
+    Dim strBandWidth As String = My.Resources.BandWidth
+    Dim strMac As String = My.Resources.Mac
+    Dim strIP As String = "IP"
+    Dim strMask As String = My.Resources.Mask
+    Dim strGateway As String = My.Resources.Gateway
+    Dim strDns As String = My.Resources.Dns
+    Dim strNoNetworkInterfaceForCurrentProfileTip As String = My.Resources.NoNetworkInterfaceForCurrentProfileTip
     '//Network Notify Form lblNetworkStatus.text
-    Dim str25 As String = My.Resources.No_Internet_connection
+    Dim strNoInternetConnection As String = My.Resources.No_Internet_connection
 
     Dim icoLevel0 As Icon = My.Resources.Level_0
     Dim icoLevel1 As Icon = My.Resources.Level_1
@@ -100,7 +100,7 @@ Public Class frmMain
 
         frmOptions.o_frmMain = Me
         ' This runs before the title is built because it may replace Module_Config.appTitle. It
-        ' also runs before any strN field is read by the chart, legend or tree.
+        ' also runs before any of the str fields is read by the chart, legend or tree.
         MultiLanguage()
         Text = Module_Config.appTitle & " " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor
 
@@ -117,13 +117,13 @@ Public Class frmMain
 
         SetControlProperty()
 
-        lblNetworkStatus.Text = str25
+        lblNetworkStatus.Text = strNoInternetConnection
         lblNetworkStatus.Visible = False
         AddHandler NetworkChange.NetworkAvailabilityChanged, AddressOf NetworkChange_NetworkAvailabilityChanged
 
         objContextMenuBar.Style = DevComponents.DotNetBar.eDotNetBarStyle.OfficeMobile2014
-        biDetailsCopySelectNode.Text = str10
-        biDetailsCopyAllNodes.Text = str11
+        biDetailsCopySelectNode.Text = strDetailsCopySelectNode
+        biDetailsCopyAllNodes.Text = strDetailsCopyAllNodes
         objCMButtonItem.SubItems.Add(biDetailsCopySelectNode)
         objCMButtonItem.SubItems.Add(biDetailsCopyAllNodes)
         objContextMenuBar.Items.Add(objCMButtonItem)
@@ -155,7 +155,7 @@ Public Class frmMain
         Next
         ComboBoxSetting.AddDataToComboBox(cbNetworkAdapters, arr)
 
-        epDetails.TitleText = str12
+        epDetails.TitleText = strNetworkInterfaceDetails
         ' This is set after the combo is filled, so selection events raised while filling are
         ' ignored. It also keeps LocationChanged from saving the position while Load is still
         ' placing the window.
@@ -171,7 +171,7 @@ Public Class frmMain
             ' Opacity is capped at 1.0, so 100 makes the form fully opaque.
             Opacity = 100
             MinimizeBox = False
-            MessageBox.Show(str24, Module_Config.appTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(strNoNetworkInterfaceForCurrentProfileTip, Module_Config.appTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Close()
         End If
 
@@ -184,31 +184,31 @@ Public Class frmMain
         Module_Config.appTitle = W10MPCL.MultiLanguage.AssemblyTitleUpdateLangText(2772)
         W10MPCL.MultiLanguage.ComponentUpdateLangText(btnXOptions, 136)
         W10MPCL.MultiLanguage.ComponentUpdateLangText(btnXClose, 5)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str1, 2773)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str2, 2774)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str3, 2775)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str4, 1243)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str5, 6)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str6, 2776)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str7, 2777)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str8, 2778)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str9, 24)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str10, 2757)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str11, 2758)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str12, 371)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str13, 216)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str14, 1197)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str15, 1198)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str16, 1009)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str17, 1200)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str18, 1150)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str19, 1191)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str20, 1192)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str21, 163)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str22, 164)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str23, 818)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str24, 2785)
-        W10MPCL.MultiLanguage.StringUpdateLangText(str25, 2786)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strReceived, 2773)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strSent, 2774)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strInterface, 2775)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strCurrentBandWidth, 1243)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strCurrent, 6)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strMaximum, 2776)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strAccumulated, 2777)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strMeanRate, 2778)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strByte, 24)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strDetailsCopySelectNode, 2757)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strDetailsCopyAllNodes, 2758)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strNetworkInterfaceDetails, 371)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strNetworkInterface, 216)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strIPv4, 1197)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strNetworkType, 1198)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strStatus, 1009)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strLeaseObtained, 1200)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strBandWidth, 1150)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strMac, 1191)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strIP, 1192)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strMask, 163)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strGateway, 164)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strDns, 818)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strNoNetworkInterfaceForCurrentProfileTip, 2785)
+        W10MPCL.MultiLanguage.StringUpdateLangText(strNoInternetConnection, 2786)
         W10MPCL.MultiLanguage.ComponentUpdateLangText(chName, 6)
         W10MPCL.MultiLanguage.ComponentUpdateLangText(chValue, 331)
         W10MPCL.MultiLanguage.ComponentUpdateLangText(tsmiNetworkStatus, 2780)
@@ -305,7 +305,7 @@ Public Class frmMain
         ' therefore only leaves rows out.
         On Error Resume Next
         atDetails.Nodes.Clear()
-        Dim myNode As Node = New Node(str13)
+        Dim myNode As Node = New Node(strNetworkInterface)
         myNode.Cells.Add(New DevComponents.AdvTree.Cell(currentNetworkInterface.Description))
         FormSetting.SetAdvTreeNodeHeight(myNode)
         atDetails.Nodes.Add(myNode)
@@ -322,12 +322,12 @@ Public Class frmMain
             Dim mc As Object = GetObject("win32_networkadapterconfiguration")
             Dim moc As Object = mc.GetInstances("settingid='" & Id & "'")
             For Each mo As Object In If(moc, New Object() {})
-                myNode = New Node(str14)
+                myNode = New Node(strIPv4)
                 myNode.Cells.Add(New DevComponents.AdvTree.Cell(CStr(mo.Caption)))
                 FormSetting.SetAdvTreeNodeHeight(myNode)
                 atDetails.Nodes.Add(myNode)
 
-                myNode = New Node(str15)
+                myNode = New Node(strNetworkType)
                 Dim networkType As String = CStr(mo.Description)
                 myNode.Cells.Add(New DevComponents.AdvTree.Cell(networkType))
                 ' The description is the adapter's full name, so the adapter's type tells a wireless
@@ -340,12 +340,12 @@ Public Class frmMain
                 End If
                 FormSetting.SetAdvTreeNodeHeight(myNode)
                 atDetails.Nodes.Add(myNode)
-                myNode = New Node(str16)
+                myNode = New Node(strStatus)
                 myNode.Cells.Add(New DevComponents.AdvTree.Cell(CStr(mo.Status)))
                 FormSetting.SetAdvTreeNodeHeight(myNode)
                 atDetails.Nodes.Add(myNode)
 
-                myNode = New Node(str17)
+                myNode = New Node(strLeaseObtained)
                 ' DHCPLeaseObtained is a WMI datetime string. When it is missing, the conversion
                 ' fails and this row is skipped.
                 myNode.Cells.Add(New DevComponents.AdvTree.Cell(CStr(ManagementDateTimeConverter.ToDateTime(CStr(mo.DHCPLeaseObtained)))))
@@ -362,12 +362,12 @@ Public Class frmMain
         Else
             currentBandWidthDesc = currentBandWidthByte.ToString & " bps"
         End If
-        myNode = New Node(str18)
+        myNode = New Node(strBandWidth)
         myNode.Cells.Add(New DevComponents.AdvTree.Cell(currentBandWidthDesc))
         FormSetting.SetAdvTreeNodeHeight(myNode)
         atDetails.Nodes.Add(myNode)
 
-        myNode = New Node(str19)
+        myNode = New Node(strMac)
         ' Each byte becomes two lowercase hex digits joined by "-". An adapter with no physical
         ' address gives an empty string and gets no row.
         Dim Mac As String = String.Join("-", currentNetworkInterface.GetPhysicalAddress.GetAddressBytes.Select(Function(z) z.ToString("x2")).ToArray())
@@ -383,7 +383,7 @@ Public Class frmMain
             Dim unicastAddress As String = Convert.ToString(aa.Address)
             If unicastAddress <> "" Then
                 If MyClsRegex.IsIPAddress(unicastAddress) Then
-                    myNode = New Node(str20)
+                    myNode = New Node(strIP)
                     myNode.Cells.Add(New DevComponents.AdvTree.Cell(unicastAddress))
                     FormSetting.SetAdvTreeNodeHeight(myNode)
                     atDetails.Nodes.Add(myNode)
@@ -392,7 +392,7 @@ Public Class frmMain
             Dim masks As String = Convert.ToString(aa.IPv4Mask)
             If masks <> "" Then
                 If MyClsRegex.IsIPAddress(masks) Then
-                    myNode = New Node(str21)
+                    myNode = New Node(strMask)
                     myNode.Cells.Add(New DevComponents.AdvTree.Cell(masks))
                     FormSetting.SetAdvTreeNodeHeight(myNode)
                     atDetails.Nodes.Add(myNode)
@@ -416,7 +416,7 @@ Public Class frmMain
             Dim gateAddress As String = Convert.ToString(gate.Address)
             If gateAddress <> "" Then
                 If MyClsRegex.IsIPAddress(gateAddress) Then
-                    myNode = New Node(str22)
+                    myNode = New Node(strGateway)
                     myNode.Cells.Add(New DevComponents.AdvTree.Cell(gateAddress))
                     FormSetting.SetAdvTreeNodeHeight(myNode)
                     atDetails.Nodes.Add(myNode)
@@ -425,19 +425,19 @@ Public Class frmMain
         Next
 
         Dim da As IPAddressCollection = ipProp.DnsAddresses
-        Dim strDns As String = ""
+        Dim strDnsServers As String = ""
         ' All DNS servers share one row, separated by ", ".
         For Each dress As IPAddress In da
-            If strDns = "" Then
-                strDns = dress.ToString()
+            If strDnsServers = "" Then
+                strDnsServers = dress.ToString()
             Else
-                strDns += ((", ") & dress.ToString())
+                strDnsServers += ((", ") & dress.ToString())
             End If
         Next
 
-        If strDns <> "" Then
-            myNode = New Node(str23)
-            myNode.Cells.Add(New DevComponents.AdvTree.Cell(strDns))
+        If strDnsServers <> "" Then
+            myNode = New Node(strDns)
+            myNode.Cells.Add(New DevComponents.AdvTree.Cell(strDnsServers))
             FormSetting.SetAdvTreeNodeHeight(myNode)
             atDetails.Nodes.Add(myNode)
         End If
@@ -474,8 +474,8 @@ Public Class frmMain
 
         Chart1.Series.Clear()
 
-        seriesReceived = New Series(str1)
-        seriesSent = New Series(str2)
+        seriesReceived = New Series(strReceived)
+        seriesSent = New Series(strSent)
 
         'fix X-values
         For i As Integer = 0 To seriesPointNumber
@@ -491,11 +491,11 @@ Public Class frmMain
 
         If Chart1.Titles.Count = 0 Then
             Chart1.Titles.Add(adapterName)
-            Chart1.Titles.Add(str3 & " : " & currentBandWidthDesc)
+            Chart1.Titles.Add(strInterface & " : " & currentBandWidthDesc)
         End If
         If Chart1.Titles.Count = 2 Then
             Chart1.Titles(0).Text = adapterName
-            Chart1.Titles(1).Text = str3 & " : " & currentBandWidthDesc
+            Chart1.Titles(1).Text = strInterface & " : " & currentBandWidthDesc
 
 
             Chart1.Titles(0).Font = New System.Drawing.Font(Me.Font.FontFamily, 12, FontStyle.Bold, GraphicsUnit.Point)
@@ -522,27 +522,27 @@ Public Class frmMain
         ' ImportDataMethod and SetChartTypeColor write by these indexes.
         Dim item As New LegendItem
         Dim itemCell As LegendCell
-        itemCell = New LegendCell(LegendCellType.Text, str4, ContentAlignment.MiddleCenter)
+        itemCell = New LegendCell(LegendCellType.Text, strCurrentBandWidth, ContentAlignment.MiddleCenter)
         itemCell.BackColor = WhiteSmoke
         itemCell.Font = newFont
         item.Cells.Add(itemCell)
-        itemCell = New LegendCell(LegendCellType.Text, str5, ContentAlignment.MiddleCenter)
+        itemCell = New LegendCell(LegendCellType.Text, strCurrent, ContentAlignment.MiddleCenter)
         itemCell.BackColor = WhiteSmoke
         itemCell.Font = newFont
         item.Cells.Add(itemCell)
-        itemCell = New LegendCell(LegendCellType.Text, str6, ContentAlignment.MiddleCenter)
+        itemCell = New LegendCell(LegendCellType.Text, strMaximum, ContentAlignment.MiddleCenter)
         itemCell.BackColor = WhiteSmoke
         itemCell.Font = newFont
         item.Cells.Add(itemCell)
-        itemCell = New LegendCell(LegendCellType.Text, str7, ContentAlignment.MiddleCenter)
+        itemCell = New LegendCell(LegendCellType.Text, strAccumulated, ContentAlignment.MiddleCenter)
         itemCell.BackColor = WhiteSmoke
         itemCell.Font = newFont
         item.Cells.Add(itemCell)
-        itemCell = New LegendCell(LegendCellType.Text, str9, ContentAlignment.MiddleCenter)
+        itemCell = New LegendCell(LegendCellType.Text, strByte, ContentAlignment.MiddleCenter)
         itemCell.BackColor = WhiteSmoke
         itemCell.Font = newFont
         item.Cells.Add(itemCell)
-        itemCell = New LegendCell(LegendCellType.Text, str8, ContentAlignment.MiddleCenter)
+        itemCell = New LegendCell(LegendCellType.Text, strMeanRate, ContentAlignment.MiddleCenter)
         itemCell.BackColor = WhiteSmoke
         itemCell.Font = newFont
         item.Cells.Add(itemCell)
