@@ -379,8 +379,8 @@ Public Class frmMain
 
         Dim ipProp As IPInterfaceProperties = currentNetworkInterface.GetIPProperties
 
-        For Each aa As UnicastIPAddressInformation In ipProp.UnicastAddresses
-            Dim unicastAddress As String = Convert.ToString(aa.Address)
+        For Each unicast As UnicastIPAddressInformation In ipProp.UnicastAddresses
+            Dim unicastAddress As String = Convert.ToString(unicast.Address)
             If unicastAddress <> "" Then
                 If MyClsRegex.IsIPAddress(unicastAddress) Then
                     myNode = New Node(strIP)
@@ -389,7 +389,7 @@ Public Class frmMain
                     atDetails.Nodes.Add(myNode)
                 End If
             End If
-            Dim masks As String = Convert.ToString(aa.IPv4Mask)
+            Dim masks As String = Convert.ToString(unicast.IPv4Mask)
             If masks <> "" Then
                 If MyClsRegex.IsIPAddress(masks) Then
                     myNode = New Node(strMask)
@@ -424,14 +424,13 @@ Public Class frmMain
             End If
         Next
 
-        Dim da As IPAddressCollection = ipProp.DnsAddresses
         Dim strDnsServers As String = ""
         ' All DNS servers share one row, separated by ", ".
-        For Each dress As IPAddress In da
+        For Each dnsAddress As IPAddress In ipProp.DnsAddresses
             If strDnsServers = "" Then
-                strDnsServers = dress.ToString()
+                strDnsServers = dnsAddress.ToString()
             Else
-                strDnsServers += ((", ") & dress.ToString())
+                strDnsServers += ((", ") & dnsAddress.ToString())
             End If
         Next
 
@@ -710,18 +709,18 @@ Public Class frmMain
         ' Rates are in bytes per second. KILOBYTE and MEGABYTE divide by 1024 and 1024² and round,
         ' so 3,145,728 B/s plots as 3072 or 3. Any other unit adds no point, and the series then
         ' loses one point this tick.
-        Dim fu As FormatUnit.EnumSizeUnit = Module_Config.YAxisUnit
-        Chart1.ChartAreas(0).AxisY.Title = fu.ToString
-        If fu = FormatUnit.EnumSizeUnit.BYTE Then
+        Dim sizeUnit As FormatUnit.EnumSizeUnit = Module_Config.YAxisUnit
+        Chart1.ChartAreas(0).AxisY.Title = sizeUnit.ToString
+        If sizeUnit = FormatUnit.EnumSizeUnit.BYTE Then
             ' The X given here is temporary; the loop below renumbers every point.
             seriesReceived.Points.AddXY(seriesReceived.Points.Count + 1, receivedRate)
             seriesSent.Points.AddXY(seriesSent.Points.Count + 1, sendRate)
 
-        ElseIf fu = FormatUnit.EnumSizeUnit.KILOBYTE Then
+        ElseIf sizeUnit = FormatUnit.EnumSizeUnit.KILOBYTE Then
             seriesReceived.Points.AddXY(seriesReceived.Points.Count + 1, Convert.ToInt64(receivedRate / 1024))
             seriesSent.Points.AddXY(seriesSent.Points.Count + 1, Convert.ToInt64(sendRate / 1024))
 
-        ElseIf fu = FormatUnit.EnumSizeUnit.MEGABYTE Then
+        ElseIf sizeUnit = FormatUnit.EnumSizeUnit.MEGABYTE Then
 
             seriesReceived.Points.AddXY(seriesReceived.Points.Count + 1, Convert.ToInt64(receivedRate / 1024 / 1024))
             seriesSent.Points.AddXY(seriesSent.Points.Count + 1, Convert.ToInt64(sendRate / 1024 / 1024))
@@ -731,7 +730,7 @@ Public Class frmMain
 
 
         Dim elapsedTime As Long
-        Dim currentRecieved As Double
+        Dim currentReceived As Double
         Dim currentSent As Double
         ' This loop renumbers X to 0..Count-1 so the newest point sits at the right edge. The
         ' legend cells are rewritten on every pass, so only the last pass, the newest point, stays
@@ -739,31 +738,31 @@ Public Class frmMain
         For k As Integer = 0 To seriesReceived.Points.Count - 1
             ' Whole seconds since startTime, rounded; it is used only for the mean.
             elapsedTime = Convert.ToInt64((Environment.TickCount - startTime) / 1000)
-            currentRecieved = seriesReceived.Points.Item(k).YValues(0)
+            currentReceived = seriesReceived.Points.Item(k).YValues(0)
 
-            seriesReceived.Points.Item(k).SetValueXY(k, currentRecieved)
+            seriesReceived.Points.Item(k).SetValueXY(k, currentReceived)
 
             currentSent = seriesSent.Points.Item(k).YValues(0)
             seriesSent.Points.Item(k).SetValueXY(k, currentSent)
 
 
-            Select Case fu
+            Select Case sizeUnit
                 Case FormatUnit.EnumSizeUnit.KILOBYTE
                     ' Plotted values were divided and rounded, so multiplying back gives whole
                     ' units. For example, 1,500 B/s plotted in KILOBYTE is stored as 1, and the
                     ' legend rebuilds 1 × 1024 = 1,024 bytes, not 1,500.
-                    currentRecieved = currentRecieved * 1024
+                    currentReceived = currentReceived * 1024
                     currentSent = currentSent * 1024
 
                 Case FormatUnit.EnumSizeUnit.MEGABYTE
-                    currentRecieved = currentRecieved * 1024 * 1024
+                    currentReceived = currentReceived * 1024 * 1024
                     currentSent = currentSent * 1024 * 1024
             End Select
 
             'update legend: current
             Chart1.Legends(0).CustomItems(1).Cells(2).Text = ( _
-               FormatUnit.FormatBytes(currentRecieved)(0) & " " _
-               & FormatUnit.FormatBytes(currentRecieved)(1) _
+               FormatUnit.FormatBytes(currentReceived)(0) & " " _
+               & FormatUnit.FormatBytes(currentReceived)(1) _
                & "/s")
 
             'update legend: maximum
