@@ -877,7 +877,7 @@ Public Class frmMain
         epDetails.Expanded = False
     End Sub
 
-#Region "BaloonText"
+#Region "Details copy menu"
     Private Sub biCopySelectNode_EventHandler() Handles biDetailsCopySelectNode.Click
         Dim currentNode As Node = atDetails.SelectedNode
         Dim nodeName As String = currentNode.Text
